@@ -4,31 +4,13 @@ End Class
 Public Class CoilCushionSalesPrintScreen
 Inherits Form
 End Class
-Public Class CoilInventoryAdjust
-Inherits Form
-End Class
-Public Class CompanySetup
-Inherits Form
-End Class
-Public Class CustomerEntry
-Inherits Form
-End Class
 Public Class CustomerPriceChangeScreen
 Inherits Form
 End Class
 Public Class CustomerPriceChangeTrialScreen
 Inherits Form
 End Class
-Public Class FiberEntry
-Inherits Form
-End Class
 Public Class OrderNavigator
-Inherits Form
-End Class
-Public Class PlantEntry
-Inherits Form
-End Class
-Public Class PolyfoamEntry
 Inherits Form
 End Class
 Public Class PrinterSetup
@@ -52,28 +34,13 @@ End Class
 Public Class StyleDetailPrintScreen
 Inherits Form
 End Class
-Public Class StyleEntry
-Inherits Form
-End Class
-Public Class StyleItemPriceChange
-Inherits Form
-End Class
 Public Class StyleListingByCustomerPrintScreen
 Inherits Form
 End Class
 Public Class StyleQuotePrintScreen
 Inherits Form
 End Class
-Public Class TermsEntry
-Inherits Form
-End Class
 Public Class TransferInvoicesToQBNavigator
-Inherits Form
-End Class
-Public Class UserEntry
-Inherits Form
-End Class
-Public Class VendorEntry
 Inherits Form
 End Class
 Public Class OrderEntry

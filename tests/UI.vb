@@ -10,6 +10,7 @@ Friend Module UI
     Public ReadOnly Messages As New List(Of String)
     Public Answer As DialogResult = DialogResult.Yes
     Private Invoker As Control
+    Private failure As Exception
 
     Public ReadOnly Property Forms As EVRADEX.My.MyProject.MyForms
         Get
@@ -19,7 +20,7 @@ Friend Module UI
 
     Public Sub Run(ByVal action As Action)
         If Invoker Is Nothing Then Start()
-        Dim failure As Exception = Nothing
+        failure = Nothing
         Invoker.Invoke(New MethodInvoker(Sub()
                                               Try
                                                   action()
@@ -35,6 +36,7 @@ Friend Module UI
         Dim ui As New Thread(Sub()
                                  Invoker = New Control()
                                  Dim handle = Invoker.Handle
+                                 AddHandler Application.ThreadException, Sub(s, e) failure = e.Exception
                                  Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
                                  AddHandler timer.Tick, AddressOf AnswerMessageBoxes
                                  timer.Start()
@@ -89,5 +91,35 @@ Friend Module UI
             End If
         Next
         Throw New TimeoutException("no PDF was printed")
+    End Function
+End Module
+
+Friend Module Screens
+    ''' <summary>
+    ''' Adds a row to the table behind a grid, as typing into its new row does; values come as
+    ''' column, value pairs.
+    ''' </summary>
+    Public Function AddRow(ByVal grid As DataGridView, ByVal ParamArray values() As Object) As DataRow
+        Dim binding = CType(grid.DataSource, BindingSource)
+        Dim table = CType(binding.DataSource, DataTable)
+        Dim row = table.NewRow()
+        For i As Integer = 0 To values.Length - 1 Step 2
+            row(values(i)) = values(i + 1)
+        Next
+        table.Rows.Add(row)
+        binding.Position = binding.Find(table.Columns(0).ColumnName, row(0))
+        Return row
+    End Function
+
+    Public Function Rows(ByVal grid As DataGridView) As List(Of DataRowView)
+        Return CType(grid.DataSource, BindingSource).Cast(Of DataRowView)().ToList()
+    End Function
+
+    Public Function Member(ByVal owner As Object, ByVal name As String) As Object
+        Return owner.GetType().GetProperty(name, Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(owner)
+    End Function
+
+    Public Function Scalar(ByVal sql As String, ByVal ParamArray parameters() As Object) As Object
+        Return GetTable(sql, parameters).Rows(0)(0)
     End Function
 End Module

@@ -1,0 +1,13 @@
+''' <summary>
+''' Fibers and their cost per pound, with their vendor as a list.
+''' </summary>
+Public Class FiberEntry
+    Inherits GridEditor
+
+    Public Sub New()
+        Text = "Fiber Entry/Edit"
+        MasterTable = "Fiber"
+        EditPermission = "Fiber Entry"
+        Lists.Add("VendorID", "SELECT VendorID, VendorName FROM Vendors ORDER BY VendorName")
+    End Sub
+End Class
