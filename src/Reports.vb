@@ -20,17 +20,20 @@ Module Reports
         AddHandler document.PrintPage, _
             Sub(sender As Object, e As PrintPageEventArgs)
                 Dim g As Graphics = e.Graphics
-                Dim area As Rectangle = e.MarginBounds
+                Dim margins As Rectangle = e.MarginBounds
+                ' Points, not the default hundredths of an inch, which Mono's printing takes for points.
+                g.PageUnit = GraphicsUnit.Point
+                Dim area As New RectangleF(margins.X * 0.72F, margins.Y * 0.72F, margins.Width * 0.72F, margins.Height * 0.72F)
                 Dim y As Single = area.Top
                 Dim widths(table.Columns.Count - 1) As Single
                 Dim total As Single = 0
                 page += 1
                 g.DrawString(MDI.COMPANYNAME1, New Font("Arial", 12, FontStyle.Bold), Brushes.Black, area.Left, y)
                 g.DrawString("Page " & page, font, Brushes.Black, area.Right - 60, y)
-                y += 22
+                y += 16
                 g.DrawString(title, New Font("Arial", 11, FontStyle.Bold), Brushes.Black, area.Left, y)
                 g.DrawString(Today.ToShortDateString(), font, Brushes.Black, area.Right - 60, y)
-                y += 30
+                y += 24
                 For c As Integer = 0 To table.Columns.Count - 1
                     widths(c) = Math.Min(40, Math.Max(table.Columns(c).ColumnName.Length, table.Rows.Cast(Of DataRow)().Select(Function(r) CellText(r(c)).Length).DefaultIfEmpty(0).Max())) + 2
                     total += widths(c)
@@ -43,13 +46,13 @@ Module Reports
                     g.DrawString(table.Columns(c).ColumnName, bold, Brushes.Black, New RectangleF(x, y, widths(c), 30))
                     x += widths(c)
                 Next
-                y += 20
+                y += 16
                 While nextRow < table.Rows.Count
                     Dim height As Single = 0
                     For c As Integer = 0 To table.Columns.Count - 1
                         height = Math.Max(height, g.MeasureString(CellText(table.Rows(nextRow)(c)), font, CInt(widths(c))).Height)
                     Next
-                    If y + height > area.Bottom And y > area.Top + 72 Then
+                    If y + height > area.Bottom And y > area.Top + 56 Then
                         e.HasMorePages = True
                         Exit Sub
                     End If

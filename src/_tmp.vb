@@ -13,9 +13,6 @@ End Class
 Public Class OrderNavigator
 Inherits Form
 End Class
-Public Class PrinterSetup
-Inherits Form
-End Class
 Public Class ProductionStyleDescriptionByCustomerPrintScreen
 Inherits Form
 End Class

@@ -40,6 +40,8 @@ Module SqlServer
 
     ' What SQLite lacks of the T-SQL that the project sends.
     Function Rewrite(ByVal sql As String) As String
+        ' REAL affinity keeps whole amounts from turning into integers, so sums stay decimal.
+        sql = Regex.Replace(sql, "\bDECIMAL\s*\(", "REAL DECIMAL(", RegexOptions.IgnoreCase)
         sql = Regex.Replace(sql, "\bINT\s+IDENTITY\s*\(\s*1\s*,\s*1\s*\)\s+PRIMARY\s+KEY", "INTEGER PRIMARY KEY AUTOINCREMENT", RegexOptions.IgnoreCase)
         Return Regex.Replace(sql, "\bSCOPE_IDENTITY\s*\(\s*\)", "last_insert_rowid()", RegexOptions.IgnoreCase)
     End Function
@@ -325,7 +327,7 @@ Module SqlServer
             Out.Write(CUShort(reader.FieldCount))
             For c = 0 To reader.FieldCount - 1
                 Dim declared = reader.GetDataTypeName(c)
-                types(c) = If(declared = "", GetType(String), reader.GetFieldType(c))
+                types(c) = If(declared = "", GetType(String), If(declared.Contains("DECIMAL"), GetType(Decimal), reader.GetFieldType(c)))
                 If declared = "" Then
                     Dim seen = rows.Select(Function(row) row(c)).Where(Function(v) Not IsDBNull(v)).Select(Function(v) v.GetType()).Distinct().ToList()
                     If seen.Contains(GetType(Double)) Then
