@@ -64,7 +64,7 @@ Public Class GridEditor
             Dim shown As DataGridViewColumn
             If Lists.ContainsKey(column.ColumnName) Then
                 Dim items As DataTable = GetTable(Lists(column.ColumnName))
-                shown = New DataGridViewComboBoxColumn With {.DataSource = items, .ValueMember = items.Columns(0).ColumnName, .DisplayMember = items.Columns(1).ColumnName}
+                shown = New DataGridViewComboBoxColumn With {.ValueMember = items.Columns(0).ColumnName, .DisplayMember = items.Columns(1).ColumnName, .DataSource = items}
             ElseIf column.DataType Is GetType(Boolean) Then
                 shown = New DataGridViewCheckBoxColumn
             Else
@@ -78,6 +78,32 @@ Public Class GridEditor
         Bind = New BindingSource(table, "")
         grid.DataSource = Bind
     End Function
+
+    ''' <summary>
+    ''' Shows a list column's name for its key: Mono's grid would show the key itself.
+    ''' </summary>
+    Private Sub Grid_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles MasterGrid.CellFormatting, DetailGrid.CellFormatting
+        Dim list = TryCast(sender.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If list Is Nothing OrElse IsDBNull(e.Value) OrElse e.Value Is Nothing Then Exit Sub
+        Dim match As DataRow() = CType(list.DataSource, DataTable).Select(list.ValueMember & " = " & e.Value)
+        If match.Length > 0 Then e.Value = match(0)(1) & ""
+        e.FormattingApplied = True
+    End Sub
+
+    ''' <summary>
+    ''' Puts the key of the name picked in a list column into the row, which Mono's grid leaves undone.
+    ''' </summary>
+    Private Sub Grid_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles MasterGrid.EditingControlShowing, DetailGrid.EditingControlShowing
+        Dim picker = TryCast(e.Control, ComboBox)
+        If picker Is Nothing Then Exit Sub
+        RemoveHandler picker.SelectionChangeCommitted, AddressOf Picked
+        AddHandler picker.SelectionChangeCommitted, AddressOf Picked
+    End Sub
+
+    Private Sub Picked(ByVal sender As Object, ByVal e As EventArgs)
+        Dim grid As DataGridView = CType(sender, IDataGridViewEditingControl).EditingControlDataGridView
+        CType(grid.CurrentRow.DataBoundItem, DataRowView)(grid.CurrentCell.OwningColumn.DataPropertyName) = CType(sender, ComboBox).SelectedValue
+    End Sub
 
     Protected Function CurrentKey() As Object
         If MasterBinding.Current Is Nothing Then Return DBNull.Value
@@ -120,7 +146,16 @@ Public Class GridEditor
         Dim current As Object = CurrentKey()
         If keys.ContainsKey(current) Then current = keys(current)
         LoadData()
-        If Not IsDBNull(current) Then MasterBinding.Position = MasterBinding.Find(Master.Columns(0).ColumnName, current)
+        SelectKey(current)
+    End Sub
+
+    ''' <summary>
+    ''' Selects the upper grid's row of that key. (Mono's Find misses a row just added.)
+    ''' </summary>
+    Protected Sub SelectKey(ByVal key As Object)
+        For i As Integer = 0 To MasterBinding.Count - 1
+            If MasterBinding(i)(0).Equals(key) Then MasterBinding.Position = i
+        Next
     End Sub
 
     ''' <summary>

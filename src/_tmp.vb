@@ -10,16 +10,10 @@ End Class
 Public Class CustomerPriceChangeTrialScreen
 Inherits Form
 End Class
-Public Class OrderNavigator
-Inherits Form
-End Class
 Public Class ProductionStyleDescriptionByCustomerPrintScreen
 Inherits Form
 End Class
 Public Class ProductionStyleDescriptionPrintScreen
-Inherits Form
-End Class
-Public Class ReceivePaymentEntry
 Inherits Form
 End Class
 Public Class SalesByCustomerPrintScreen
@@ -36,12 +30,4 @@ Inherits Form
 End Class
 Public Class StyleQuotePrintScreen
 Inherits Form
-End Class
-Public Class TransferInvoicesToQBNavigator
-Inherits Form
-End Class
-Public Class OrderEntry
-Inherits Form
-Public Sub NewOrder()
-End Sub
 End Class
