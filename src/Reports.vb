@@ -131,4 +131,40 @@ Module Reports
             GetTable("SELECT StyleNumber AS Style, StyleDescription AS Description, ProductionDescription AS [Production Description] FROM Styles WHERE Active = 1 AND (@StyleID = 0 OR StyleID = @StyleID) AND (@CustomerID = 0 OR CustomerID = @CustomerID) ORDER BY StyleNumber", _
                      "@StyleID", styleId, "@CustomerID", customerId))
     End Sub
+
+    ''' <summary>
+    ''' The lines o and l of Complete orders dated from the first to the last day given.
+    ''' </summary>
+    Private Function SalesBetween(ByVal query As String, ByVal fromDate As Date, ByVal toDate As Date, ByVal rest As String) As DataTable
+        Return GetTable(query & " FROM Orders o INNER JOIN OrderLines l ON l.OrderID = o.OrderID LEFT JOIN Customers c ON c.CustomerID = o.CustomerID LEFT JOIN Styles s ON s.StyleID = l.StyleID WHERE o.OrderStatus = @Status AND o.OrderDate >= @From AND o.OrderDate < @To " & rest, _
+                        "@Status", MDI.ORDERSTATUSCOMPLETE, "@From", fromDate.Date, "@To", toDate.Date.AddDays(1))
+    End Function
+
+    Public Sub SalesByCustomerReportPrint(ByVal fromDate As Date, ByVal toDate As Date)
+        PrintTable("Sales By Customer " & fromDate.ToShortDateString() & " - " & toDate.ToShortDateString(), _
+            SalesBetween("SELECT c.CustomerName AS Customer, SUM(l.Quantity * l.Price) AS Sales", fromDate, toDate, "GROUP BY c.CustomerName ORDER BY c.CustomerName"))
+    End Sub
+
+    Public Sub SalesByCustomerSummaryReportPrint(ByVal fromDate As Date, ByVal toDate As Date)
+        PrintTable("Style Count By Customer " & fromDate.ToShortDateString() & " - " & toDate.ToShortDateString(), _
+            SalesBetween("SELECT c.CustomerName AS Customer, s.StyleNumber AS Style, SUM(l.Quantity) AS Quantity", fromDate, toDate, "GROUP BY c.CustomerName, s.StyleNumber ORDER BY c.CustomerName, s.StyleNumber"))
+    End Sub
+
+    Public Sub CoilCushionSalesReportPrint(ByVal fromDate As Date, ByVal toDate As Date)
+        PrintTable("Coil Cushion Sales " & fromDate.ToShortDateString() & " - " & toDate.ToShortDateString(), _
+            SalesBetween("SELECT s.StyleNumber AS Style, s.StyleDescription AS Description, SUM(l.Quantity) AS Quantity, SUM(l.Quantity * l.Price) AS Amount", fromDate, toDate, "AND s.CoilCushion = 1 GROUP BY s.StyleNumber, s.StyleDescription ORDER BY s.StyleNumber"))
+    End Sub
+
+    ''' <summary>
+    ''' A customer's active styles and prices; a percent other than 0 prices a trial change.
+    ''' </summary>
+    Public Sub StyleQuoteReportPrint(ByVal customerId As Integer, ByVal customerName As String, ByVal percent As Decimal)
+        PrintTable("Style Quote - " & customerName & If(percent <> 0, " (trial " & percent & "%)", ""), _
+            GetTable("SELECT StyleNumber AS Style, StyleDescription AS Description, ROUND(Price * (1 + @Percent / 100), 2) AS Price FROM Styles WHERE CustomerID = @CustomerID AND Active = 1 ORDER BY StyleNumber", _
+                     "@Percent", percent, "@CustomerID", customerId))
+    End Sub
+
+    Public Sub StyleListingByCustomerReportPrint(ByVal customerId As Integer, ByVal customerName As String)
+        PrintTable("Style Listing - " & customerName, GetTable("SELECT StyleNumber AS Style, StyleDescription AS Description, Cost, Price, Active FROM Styles WHERE CustomerID = @CustomerID ORDER BY StyleNumber", "@CustomerID", customerId))
+    End Sub
 End Module

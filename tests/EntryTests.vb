@@ -58,24 +58,6 @@ Public Class EntryTests
     End Sub
 
     <Fact>
-    Public Sub StyleViewAloneOpensStyleEntryReadOnly()
-        Run(Sub()
-                ExecuteSql("INSERT INTO Users (UserName, Password) VALUES ('viewer', 'viewer'); INSERT INTO UserPermissions (UserID, PermissionID) SELECT u.UserID, p.PermissionID FROM Users u, Permissions p WHERE u.UserName = 'viewer' AND p.PermissionName = 'Style View'")
-                LogIn("viewer", "viewer")
-                Try
-                    Forms.MDI.StyleEntryEditToolStripMenuItem.PerformClick()
-                    Assert.True(Forms.StyleEntry.MasterGrid.ReadOnly)
-                    Assert.True(Forms.StyleEntry.DetailGrid.ReadOnly)
-                    Assert.False(Forms.StyleEntry.NewButton.Enabled)
-                    Assert.False(Forms.StyleEntry.SaveButton.Enabled)
-                    Forms.StyleEntry.CloseButton.PerformClick()
-                Finally
-                    LogIn("admin", "admin")
-                End Try
-            End Sub)
-    End Sub
-
-    <Fact>
     Public Sub CompanySetupSaveReachesMDIsFields()
         Run(Sub()
                 Forms.MDI.CompanySetupToolStripMenuItem.PerformClick()

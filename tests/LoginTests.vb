@@ -18,9 +18,7 @@ Public Class LoginTests
     <Fact>
     Public Sub PermissionsFollowTheUserPermissionsTable()
         Run(Sub()
-                ExecuteSql("INSERT INTO Users (UserName, Password) VALUES ('clerk', 'clerk')")
-                ExecuteSql("INSERT INTO UserPermissions (UserID, PermissionID) SELECT u.UserID, p.PermissionID FROM Users u, Permissions p WHERE u.UserName = 'clerk' AND p.PermissionName = 'Vendor Entry'")
-                LogIn("clerk", "clerk")
+                LogInWith("Vendor Entry")
                 Try
                     Assert.True(ValidatePermission("Vendor Entry"))
                     Assert.False(ValidatePermission("Customer Entry"))

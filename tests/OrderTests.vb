@@ -21,8 +21,7 @@ Public Class OrderTests
     <Fact>
     Public Sub OrderViewAloneOpensOrderEntryReadOnlyWithoutANewOrder()
         Run(Sub()
-                ExecuteSql("INSERT INTO Users (UserName, Password) VALUES ('orderviewer', 'x'); INSERT INTO UserPermissions (UserID, PermissionID) SELECT u.UserID, p.PermissionID FROM Users u, Permissions p WHERE u.UserName = 'orderviewer' AND p.PermissionName = 'Order View'")
-                LogIn("orderviewer", "x")
+                LogInWith("Order View")
                 Try
                     Forms.MDI.OrderEntryToolStripMenuItem.PerformClick()
                     Assert.True(Forms.OrderEntry.MasterGrid.ReadOnly)
@@ -87,8 +86,8 @@ Public Class OrderTests
                 Assert.Equal("1 invoice(s) transferred to " & file & ".", Messages.Last())
                 Dim lines = IO.File.ReadAllLines(file)
                 Assert.Equal(7, lines.Length)
-                Assert.Equal("TRNS" & vbTab & "INVOICE" & vbTab & "03/02/2026" & vbTab & "Accounts Receivable" & vbTab & "QB Customer" & vbTab & "35.50" & vbTab & orderId, lines(3))
-                Assert.Equal("SPL" & vbTab & "INVOICE" & vbTab & "03/02/2026" & vbTab & vbTab & vbTab & "-30.00" & vbTab & orderId & vbTab & Forms.MDI.QBITEMNAME & vbTab & "-3" & vbTab & "10.00" & vbTab & Forms.MDI.QBTAXCODE, lines(4))
+                Assert.Equal(Join({"TRNS", "INVOICE", "03/02/2026", "Accounts Receivable", "QB Customer", "35.50", orderId}, vbTab), lines(3))
+                Assert.Equal(Join({"SPL", "INVOICE", "03/02/2026", "", "", "-30.00", orderId, Forms.MDI.QBITEMNAME, "-3", "10.00", Forms.MDI.QBTAXCODE}, vbTab), lines(4))
                 Assert.StartsWith("SPL", lines(5))
                 Assert.Equal("ENDTRNS", lines(6))
                 IO.File.Delete(file)

@@ -11,6 +11,7 @@ Friend Module UI
     Public Answer As DialogResult = DialogResult.Yes
     Private Invoker As Control
     Private failure As Exception
+    Private ReadOnly Ready As New ManualResetEvent(False)
 
     Public ReadOnly Property Forms As EVRADEX.My.MyProject.MyForms
         Get
@@ -19,36 +20,37 @@ Friend Module UI
     End Property
 
     Public Sub Run(ByVal action As Action)
-        If Invoker Is Nothing Then Start()
+        If Invoker Is Nothing Then
+            Dim ui As New Thread(AddressOf Start)
+            ui.SetApartmentState(ApartmentState.STA)
+            ui.IsBackground = True
+            ui.Start()
+            Ready.WaitOne()
+        End If
         failure = Nothing
-        Invoker.Invoke(New MethodInvoker(Sub()
-                                              Try
-                                                  action()
-                                              Catch ex As Exception
-                                                  failure = ex
-                                              End Try
-                                          End Sub))
+        Invoker.Invoke(New Action(Of Action)(AddressOf Attempt), action)
         If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
+    Private Sub Attempt(ByVal action As Action)
+        Try
+            action()
+        Catch ex As Exception
+            failure = ex
+        End Try
+    End Sub
+
     Private Sub Start()
-        Dim ready As New ManualResetEvent(False)
-        Dim ui As New Thread(Sub()
-                                 Invoker = New Control()
-                                 Dim handle = Invoker.Handle
-                                 AddHandler Application.ThreadException, Sub(s, e) failure = e.Exception
-                                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-                                 AddHandler timer.Tick, AddressOf AnswerMessageBoxes
-                                 timer.Start()
-                                 Forms.MDI.Show()
-                                 LogIn("admin", "admin")
-                                 ready.Set()
-                                 Application.Run()
-                             End Sub)
-        ui.SetApartmentState(ApartmentState.STA)
-        ui.IsBackground = True
-        ui.Start()
-        ready.WaitOne()
+        Invoker = New Control()
+        Dim handle = Invoker.Handle
+        AddHandler Application.ThreadException, Sub(s, e) failure = e.Exception
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, AddressOf AnswerMessageBoxes
+        timer.Start()
+        Forms.MDI.Show()
+        LogIn("admin", "admin")
+        Ready.Set()
+        Application.Run()
     End Sub
 
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
@@ -69,6 +71,15 @@ Friend Module UI
         Forms.Login.UsernameTextBox.Text = user
         Forms.Login.PasswordTextBox.Text = password
         Forms.Login.OK.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Logs in as a new user who holds only the permission given.
+    ''' </summary>
+    Public Sub LogInWith(ByVal permission As String)
+        Dim user = "user" & Now.Ticks
+        ExecuteSql("INSERT INTO Users (UserName, Password) VALUES (@User, 'x'); INSERT INTO UserPermissions (UserID, PermissionID) SELECT SCOPE_IDENTITY(), PermissionID FROM Permissions WHERE PermissionName = @Permission", "@User", user, "@Permission", permission)
+        LogIn(user, "x")
     End Sub
 
     ''' <summary>

@@ -1,19 +1,11 @@
 Namespace My
     ' The user settings of App.config: the printer that reports go to.
-    <Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()> _
     Partial Friend NotInheritable Class MySettings
         Inherits Global.System.Configuration.ApplicationSettingsBase
 
-        Private Shared defaultInstance As MySettings = CType(Global.System.Configuration.ApplicationSettingsBase.Synchronized(New MySettings()), MySettings)
+        Public Shared ReadOnly Property [Default]() As MySettings = CType(Synchronized(New MySettings()), MySettings)
 
-        Public Shared ReadOnly Property [Default]() As MySettings
-            Get
-                Return defaultInstance
-            End Get
-        End Property
-
-        <Global.System.Configuration.UserScopedSettingAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("")> _
         Public Property ReportPrinter() As String
             Get
                 Return CType(Me("ReportPrinter"), String)
@@ -26,7 +18,6 @@ Namespace My
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
     Friend Module MySettingsProperty
-        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")> _
         Friend ReadOnly Property Settings() As Global.EVRADEX.My.MySettings
             Get
                 Return Global.EVRADEX.My.MySettings.Default

@@ -220,34 +220,11 @@ Module SqlServer
         Private Shared Function ReadValue(ByVal r As BinaryReader) As Object
             Dim type = r.ReadByte()
             Select Case type
-                Case &HE7, &HA7, &H63, &H23
-                    Dim unicode = type = &HE7 OrElse type = &H63
-                    Dim bytes As Byte()
-                    If type = &H63 OrElse type = &H23 Then
-                        r.ReadInt32()
-                        r.ReadBytes(5)
-                        Dim length = r.ReadInt32()
-                        If length = -1 Then Return DBNull.Value
-                        bytes = r.ReadBytes(length)
-                    Else
-                        Dim maxLength = r.ReadUInt16()
-                        r.ReadBytes(5)
-                        If maxLength = &HFFFF Then
-                            If r.ReadUInt64() = ULong.MaxValue Then Return DBNull.Value
-                            Dim chunks As New MemoryStream()
-                            Do
-                                Dim chunk = r.ReadInt32()
-                                If chunk = 0 Then Exit Do
-                                chunks.Write(r.ReadBytes(chunk), 0, chunk)
-                            Loop
-                            bytes = chunks.ToArray()
-                        Else
-                            Dim length = r.ReadUInt16()
-                            If length = &HFFFF Then Return DBNull.Value
-                            bytes = r.ReadBytes(length)
-                        End If
-                    End If
-                    Return If(unicode, Encoding.Unicode.GetString(bytes), Encoding.UTF8.GetString(bytes))
+                Case &HE7
+                    r.ReadBytes(7)
+                    Dim length = r.ReadUInt16()
+                    If length = &HFFFF Then Return DBNull.Value
+                    Return Encoding.Unicode.GetString(r.ReadBytes(length))
                 Case &H6C, &H6A
                     r.ReadBytes(2)
                     Dim scale = r.ReadByte()

@@ -1,0 +1,15 @@
+''' <summary>
+''' A customer's styles.
+''' </summary>
+Public Class StyleListingByCustomerPrintScreen
+    Inherits ReportScreen
+
+    Public Sub New()
+        Text = "Style Listing By Customer"
+        ChoiceQuery = Customers
+    End Sub
+
+    Protected Overrides Sub PrintReport()
+        StyleListingByCustomerReportPrint(ChoiceList.SelectedValue, ChoiceList.Text)
+    End Sub
+End Class
