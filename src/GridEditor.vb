@@ -160,9 +160,9 @@ Public Class GridEditor
 
     ''' <summary>
     ''' Writes the rows in the given states with parameterized INSERT, UPDATE and DELETE. An INSERT
-    ''' leaves out the key and the empty columns, so the table's defaults apply, and a new row
-    ''' left blank (the grid's row for typing a new one) is not written; keys maps each new
-    ''' row's temporary key to the one the database gave it.
+    ''' leaves out the key and the empty columns, so the table's defaults apply, and a row added
+    ''' with New but left blank is not written; keys maps each new row's temporary key to the
+    ''' one the database gave it.
     ''' </summary>
     Private Sub SaveRows(ByVal table As DataTable, ByVal name As String, ByVal states As DataViewRowState, ByVal keys As Dictionary(Of Object, Object))
         Dim key As String = "[" & table.Columns(0).ColumnName & "]"
