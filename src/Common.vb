@@ -4,6 +4,15 @@
 ''' </summary>
 Module Common
     ''' <summary>
+    ''' The (key, name) lists that the screens show for a foreign key or a choice.
+    ''' </summary>
+    Public Const CustomerList As String = "SELECT CustomerID, CustomerName FROM Customers ORDER BY CustomerName"
+    Public Const StyleList As String = "SELECT StyleID, StyleNumber FROM Styles ORDER BY StyleNumber"
+    Public Const VendorList As String = "SELECT VendorID, VendorName FROM Vendors ORDER BY VendorName"
+    Public Const FiberList As String = "SELECT FiberID, FiberDescription FROM Fiber ORDER BY FiberDescription"
+    Public Const PolyfoamList As String = "SELECT PolyfoamID, PolyfoamDescription FROM Polyfoam ORDER BY PolyfoamDescription"
+
+    ''' <summary>
     ''' True when MDI.CURRENTUSER holds the permission of that name.
     ''' </summary>
     Public Function ValidatePermission(ByVal PermissionName As String) As Boolean

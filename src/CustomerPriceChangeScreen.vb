@@ -6,7 +6,7 @@ Public Class CustomerPriceChangeScreen
 
     Public Sub New()
         Text = "Style Price Change"
-        ChoiceQuery = Customers
+        ChoiceQuery = CustomerList
         UsesPercent = True
         PrintButton.Text = "Change"
     End Sub

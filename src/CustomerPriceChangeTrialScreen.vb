@@ -6,7 +6,7 @@ Public Class CustomerPriceChangeTrialScreen
 
     Public Sub New()
         Text = "Style Quote - Trial"
-        ChoiceQuery = Customers
+        ChoiceQuery = CustomerList
         UsesPercent = True
     End Sub
 

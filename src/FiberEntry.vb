@@ -8,6 +8,6 @@ Public Class FiberEntry
         Text = "Fiber Entry/Edit"
         MasterTable = "Fiber"
         EditPermission = "Fiber Entry"
-        Lists.Add("VendorID", "SELECT VendorID, VendorName FROM Vendors ORDER BY VendorName")
+        Lists.Add("VendorID", VendorList)
     End Sub
 End Class

@@ -11,8 +11,8 @@ Public Class OrderEntry
         EditPermission = "Order Entry/Edit"
         DetailTable = "OrderLines"
         LinkColumn = "OrderID"
-        Lists.Add("CustomerID", "SELECT CustomerID, CustomerName FROM Customers ORDER BY CustomerName")
-        Lists.Add("StyleID", "SELECT StyleID, StyleNumber FROM Styles ORDER BY StyleNumber")
+        Lists.Add("CustomerID", CustomerList)
+        Lists.Add("StyleID", StyleList)
     End Sub
 
     Protected Overrides Sub LoadData()

@@ -8,6 +8,6 @@ Public Class PolyfoamEntry
         Text = "Polyfoam Entry/Edit"
         MasterTable = "Polyfoam"
         EditPermission = "Polyfoam Entry"
-        Lists.Add("VendorID", "SELECT VendorID, VendorName FROM Vendors ORDER BY VendorName")
+        Lists.Add("VendorID", VendorList)
     End Sub
 End Class

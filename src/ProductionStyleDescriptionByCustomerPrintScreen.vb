@@ -6,7 +6,7 @@ Public Class ProductionStyleDescriptionByCustomerPrintScreen
 
     Public Sub New()
         Text = "Production Style Description Report - By Customer"
-        ChoiceQuery = Customers
+        ChoiceQuery = CustomerList
     End Sub
 
     Protected Overrides Sub PrintReport()

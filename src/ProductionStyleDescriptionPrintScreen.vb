@@ -6,7 +6,7 @@ Public Class ProductionStyleDescriptionPrintScreen
 
     Public Sub New()
         Text = "Production Style Description Report - Single"
-        ChoiceQuery = Styles
+        ChoiceQuery = StyleList
     End Sub
 
     Protected Overrides Sub PrintReport()

@@ -3,14 +3,12 @@
 ''' and Print. A subclass names its list's query, shows what it needs and does its one thing.
 ''' </summary>
 Public Class ReportScreen
-    Protected Const Customers As String = "SELECT CustomerID, CustomerName FROM Customers ORDER BY CustomerName"
-    Protected Const Styles As String = "SELECT StyleID, StyleNumber FROM Styles ORDER BY StyleNumber"
     Protected ChoiceQuery As String = ""
     Protected UsesDates As Boolean = False
     Protected UsesPercent As Boolean = False
 
     Private Sub ReportScreen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ChoiceLabel.Text = If(ChoiceQuery = Customers, "Customer", "Style")
+        ChoiceLabel.Text = If(ChoiceQuery = CustomerList, "Customer", "Style")
         ChoiceLabel.Visible = ChoiceQuery <> ""
         ChoiceList.Visible = ChoiceQuery <> ""
         If ChoiceQuery <> "" Then

@@ -6,7 +6,7 @@ Public Class StyleDetailPrintScreen
 
     Public Sub New()
         Text = "Style Listing Detail - Single"
-        ChoiceQuery = Styles
+        ChoiceQuery = StyleList
     End Sub
 
     Protected Overrides Sub PrintReport()

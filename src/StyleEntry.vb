@@ -10,8 +10,8 @@ Public Class StyleEntry
         EditPermission = "Style Entry"
         DetailTable = "StyleItems"
         LinkColumn = "StyleID"
-        Lists.Add("CustomerID", "SELECT CustomerID, CustomerName FROM Customers ORDER BY CustomerName")
-        Lists.Add("FiberID", "SELECT FiberID, FiberDescription FROM Fiber ORDER BY FiberDescription")
-        Lists.Add("PolyfoamID", "SELECT PolyfoamID, PolyfoamDescription FROM Polyfoam ORDER BY PolyfoamDescription")
+        Lists.Add("CustomerID", CustomerList)
+        Lists.Add("FiberID", FiberList)
+        Lists.Add("PolyfoamID", PolyfoamList)
     End Sub
 End Class

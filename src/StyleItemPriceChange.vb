@@ -11,8 +11,8 @@ Public Class StyleItemPriceChange
         DetailTable = "StyleItems"
         LinkColumn = "StyleID"
         ReadOnlyMaster = True
-        Lists.Add("FiberID", "SELECT FiberID, FiberDescription FROM Fiber ORDER BY FiberDescription")
-        Lists.Add("PolyfoamID", "SELECT PolyfoamID, PolyfoamDescription FROM Polyfoam ORDER BY PolyfoamDescription")
+        Lists.Add("FiberID", FiberList)
+        Lists.Add("PolyfoamID", PolyfoamList)
     End Sub
 
     Private ChangedStyles As New List(Of Object)

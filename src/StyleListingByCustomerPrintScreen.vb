@@ -6,7 +6,7 @@ Public Class StyleListingByCustomerPrintScreen
 
     Public Sub New()
         Text = "Style Listing By Customer"
-        ChoiceQuery = Customers
+        ChoiceQuery = CustomerList
     End Sub
 
     Protected Overrides Sub PrintReport()

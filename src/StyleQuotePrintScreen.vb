@@ -6,7 +6,7 @@ Public Class StyleQuotePrintScreen
 
     Public Sub New()
         Text = "Style Quote"
-        ChoiceQuery = Customers
+        ChoiceQuery = CustomerList
     End Sub
 
     Protected Overrides Sub PrintReport()
