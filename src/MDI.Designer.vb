@@ -41,7 +41,7 @@ Partial Class MDI
         Me.AdministrativeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CustomerEntryEditToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FiberEntryEditToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.LocationEntryEditToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PlantEntryEditToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PolyfoamEntryeditToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StyleEntryEditToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TermsEntryEditToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -179,7 +179,7 @@ Partial Class MDI
         '
         'AdministrativeToolStripMenuItem
         '
-        Me.AdministrativeToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CustomerEntryEditToolStripMenuItem, Me.FiberEntryEditToolStripMenuItem, Me.LocationEntryEditToolStripMenuItem, Me.PolyfoamEntryeditToolStripMenuItem, Me.StyleEntryEditToolStripMenuItem, Me.TermsEntryEditToolStripMenuItem, Me.UserEntryEditToolStripMenuItem, Me.VendorEntryEditToolStripMenuItem, Me.StylePriceChangeToolStripMenuItem, Me.StyleItemPriceChangeToolStripMenuItem, Me.UpdateStyleCostsToolStripMenuItem})
+        Me.AdministrativeToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CustomerEntryEditToolStripMenuItem, Me.FiberEntryEditToolStripMenuItem, Me.PlantEntryEditToolStripMenuItem, Me.PolyfoamEntryeditToolStripMenuItem, Me.StyleEntryEditToolStripMenuItem, Me.TermsEntryEditToolStripMenuItem, Me.UserEntryEditToolStripMenuItem, Me.VendorEntryEditToolStripMenuItem, Me.StylePriceChangeToolStripMenuItem, Me.StyleItemPriceChangeToolStripMenuItem, Me.UpdateStyleCostsToolStripMenuItem})
         Me.AdministrativeToolStripMenuItem.Name = "AdministrativeToolStripMenuItem"
         Me.AdministrativeToolStripMenuItem.Size = New System.Drawing.Size(96, 20)
         Me.AdministrativeToolStripMenuItem.Text = "Administrative"
@@ -196,11 +196,11 @@ Partial Class MDI
         Me.FiberEntryEditToolStripMenuItem.Size = New System.Drawing.Size(209, 22)
         Me.FiberEntryEditToolStripMenuItem.Text = "Fiber Entry/Edit"
         '
-        'LocationEntryEditToolStripMenuItem
+        'PlantEntryEditToolStripMenuItem
         '
-        Me.LocationEntryEditToolStripMenuItem.Name = "LocationEntryEditToolStripMenuItem"
-        Me.LocationEntryEditToolStripMenuItem.Size = New System.Drawing.Size(209, 22)
-        Me.LocationEntryEditToolStripMenuItem.Text = "Plant Entry/Edit"
+        Me.PlantEntryEditToolStripMenuItem.Name = "PlantEntryEditToolStripMenuItem"
+        Me.PlantEntryEditToolStripMenuItem.Size = New System.Drawing.Size(209, 22)
+        Me.PlantEntryEditToolStripMenuItem.Text = "Plant Entry/Edit"
         '
         'PolyfoamEntryeditToolStripMenuItem
         '
@@ -473,7 +473,7 @@ Partial Class MDI
     Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents VendorEntryEditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents UserEntryEditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents LocationEntryEditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PlantEntryEditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FiberEntryEditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PolyfoamEntryeditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents StyleEntryEditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

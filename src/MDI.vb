@@ -117,11 +117,7 @@ Public Class MDI
         End If
     End Sub
 
-    ''' <summary>
-    ''' The menu item is named Location but its caption reads Plant, and it checks the "Plant Entry"
-    ''' permission.
-    ''' </summary>
-    Private Sub LocationEntryEditToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LocationEntryEditToolStripMenuItem.Click
+    Private Sub PlantEntryEditToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlantEntryEditToolStripMenuItem.Click
         If ValidatePermission("Plant Entry") = True Then
             PlantEntry.MdiParent = Me
             PlantEntry.Show()

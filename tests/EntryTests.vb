@@ -2,7 +2,7 @@ Public Class EntryTests
     <Theory>
     <InlineData("CustomerEntryEditToolStripMenuItem", "CustomerEntry", "Customers")>
     <InlineData("VendorEntryEditToolStripMenuItem", "VendorEntry", "Vendors")>
-    <InlineData("LocationEntryEditToolStripMenuItem", "PlantEntry", "Plants")>
+    <InlineData("PlantEntryEditToolStripMenuItem", "PlantEntry", "Plants")>
     <InlineData("FiberEntryEditToolStripMenuItem", "FiberEntry", "Fiber")>
     <InlineData("PolyfoamEntryeditToolStripMenuItem", "PolyfoamEntry", "Polyfoam")>
     <InlineData("TermsEntryEditToolStripMenuItem", "TermsEntry", "Terms")>
