@@ -61,7 +61,7 @@ Partial Class MDI
         Me.SalesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SalesByCustomerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CoilCushionSalesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SyleCountByCustomerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.StyleCountByCustomerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StyleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StyleListingSummaryToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StyleListingSummaryAllInActiveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -303,7 +303,7 @@ Partial Class MDI
         '
         'SalesToolStripMenuItem
         '
-        Me.SalesToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SalesByCustomerToolStripMenuItem, Me.CoilCushionSalesToolStripMenuItem, Me.SyleCountByCustomerToolStripMenuItem})
+        Me.SalesToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SalesByCustomerToolStripMenuItem, Me.CoilCushionSalesToolStripMenuItem, Me.StyleCountByCustomerToolStripMenuItem})
         Me.SalesToolStripMenuItem.Name = "SalesToolStripMenuItem"
         Me.SalesToolStripMenuItem.Size = New System.Drawing.Size(183, 22)
         Me.SalesToolStripMenuItem.Text = "Sales"
@@ -320,11 +320,11 @@ Partial Class MDI
         Me.CoilCushionSalesToolStripMenuItem.Size = New System.Drawing.Size(202, 22)
         Me.CoilCushionSalesToolStripMenuItem.Text = "Coil Cushion Sales"
         '
-        'SyleCountByCustomerToolStripMenuItem
+        'StyleCountByCustomerToolStripMenuItem
         '
-        Me.SyleCountByCustomerToolStripMenuItem.Name = "SyleCountByCustomerToolStripMenuItem"
-        Me.SyleCountByCustomerToolStripMenuItem.Size = New System.Drawing.Size(202, 22)
-        Me.SyleCountByCustomerToolStripMenuItem.Text = "Syle Count By Customer"
+        Me.StyleCountByCustomerToolStripMenuItem.Name = "StyleCountByCustomerToolStripMenuItem"
+        Me.StyleCountByCustomerToolStripMenuItem.Size = New System.Drawing.Size(202, 22)
+        Me.StyleCountByCustomerToolStripMenuItem.Text = "Syle Count By Customer"
         '
         'StyleToolStripMenuItem
         '
@@ -517,6 +517,6 @@ Partial Class MDI
     Friend WithEvents ProductionStyleDescriptionReportAllActiveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ProductionStyleDescriptionReportByCustomerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents StyleQuoteTrialToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SyleCountByCustomerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StyleCountByCustomerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
 End Class

@@ -544,7 +544,7 @@ Public Class MDI
         End If
     End Sub
 
-    Private Sub SyleCountByCustomerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SyleCountByCustomerToolStripMenuItem.Click
+    Private Sub StyleCountByCustomerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StyleCountByCustomerToolStripMenuItem.Click
         ' Style count by customer reuses the "Sales By Customer Report" permission rather than a
         ' separate one.
         If ValidatePermission("Sales By Customer Report") = True Then

@@ -27,7 +27,7 @@ Public Class ReportScreenTests
                                "@Date", order(1), "@Status", order(0), "@Name", customer, "@StyleID", styleId, "@Quantity", order(2))
                 Next
             End Sub)
-        For Each screen In {New String() {"SalesByCustomerToolStripMenuItem", "SalesByCustomerPrintScreen", "20.00"}, New String() {"SyleCountByCustomerToolStripMenuItem", "SalesByCustomerSummaryReportScreen", "2.00"}, New String() {"CoilCushionSalesToolStripMenuItem", "CoilCushionSalesPrintScreen", "2.00\s+20.00"}}
+        For Each screen In {New String() {"SalesByCustomerToolStripMenuItem", "SalesByCustomerPrintScreen", "20.00"}, New String() {"StyleCountByCustomerToolStripMenuItem", "SalesByCustomerSummaryReportScreen", "2.00"}, New String() {"CoilCushionSalesToolStripMenuItem", "CoilCushionSalesPrintScreen", "2.00\s+20.00"}}
             Dim form = Open(screen(0), screen(1))
             Run(Sub()
                     form.FromDate.Value = New Date(2026, 5, 1)
