@@ -75,8 +75,8 @@ Partial Class MDI
         Me.ProductionStyleDescriptionReportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ProductionStyleDescriptionReportByCustomerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ProductionStyleDescriptionReportAllActiveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.AboutToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.UpdateToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusStrip = New System.Windows.Forms.StatusStrip()
         Me.ToolStripStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
@@ -88,7 +88,7 @@ Partial Class MDI
         'MenuStrip
         '
         Me.MenuStrip.Enabled = False
-        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.OrdersToolStripMenuItem, Me.AccountsReceivableToolStripMenuItem, Me.CoilInventoryToolStripMenuItem, Me.AdministrativeToolStripMenuItem, Me.ReportsToolStripMenuItem, Me.AboutToolStripMenuItem})
+        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.OrdersToolStripMenuItem, Me.AccountsReceivableToolStripMenuItem, Me.CoilInventoryToolStripMenuItem, Me.AdministrativeToolStripMenuItem, Me.ReportsToolStripMenuItem, Me.HelpToolStripMenuItem})
         Me.MenuStrip.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip.Name = "MenuStrip"
         Me.MenuStrip.Size = New System.Drawing.Size(838, 24)
@@ -405,18 +405,18 @@ Partial Class MDI
         Me.ProductionStyleDescriptionReportAllActiveToolStripMenuItem.Size = New System.Drawing.Size(341, 22)
         Me.ProductionStyleDescriptionReportAllActiveToolStripMenuItem.Text = "Production Style Description Report - All Active"
         '
+        'HelpToolStripMenuItem
+        '
+        Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AboutToolStripMenuItem, Me.UpdateToolStripMenuItem})
+        Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
+        Me.HelpToolStripMenuItem.Size = New System.Drawing.Size(44, 20)
+        Me.HelpToolStripMenuItem.Text = "Help"
+        '
         'AboutToolStripMenuItem
         '
-        Me.AboutToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AboutToolStripMenuItem1, Me.UpdateToolStripMenuItem})
         Me.AboutToolStripMenuItem.Name = "AboutToolStripMenuItem"
-        Me.AboutToolStripMenuItem.Size = New System.Drawing.Size(44, 20)
-        Me.AboutToolStripMenuItem.Text = "Help"
-        '
-        'AboutToolStripMenuItem1
-        '
-        Me.AboutToolStripMenuItem1.Name = "AboutToolStripMenuItem1"
-        Me.AboutToolStripMenuItem1.Size = New System.Drawing.Size(112, 22)
-        Me.AboutToolStripMenuItem1.Text = "About"
+        Me.AboutToolStripMenuItem.Size = New System.Drawing.Size(112, 22)
+        Me.AboutToolStripMenuItem.Text = "About"
         '
         'UpdateToolStripMenuItem
         '
@@ -470,7 +470,7 @@ Partial Class MDI
     Friend WithEvents AdministrativeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CustomerEntryEditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReportsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents VendorEntryEditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents UserEntryEditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PlantEntryEditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -511,7 +511,7 @@ Partial Class MDI
     Friend WithEvents CoilInventoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AdjustCoilInventoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CoilInventoryReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents AboutToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents UpdateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ProductionStyleDescriptionReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ProductionStyleDescriptionReportAllActiveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

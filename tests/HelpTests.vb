@@ -2,7 +2,7 @@ Public Class HelpTests
     <Fact>
     Public Sub AboutShowsTheBuiltVersionAndUpdateReturnsQuietly()
         Run(Sub()
-                Forms.MDI.AboutToolStripMenuItem1.PerformClick()
+                Forms.MDI.AboutToolStripMenuItem.PerformClick()
                 Assert.Contains("Version " & GetType(MDI).Assembly.GetName().Version.ToString(), Forms.AboutBox.InfoLabel.Text)
                 Forms.AboutBox.OKButton.PerformClick()
                 Dim before = Messages.Count
