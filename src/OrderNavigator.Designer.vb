@@ -20,7 +20,7 @@ Partial Class OrderNavigator
         Me.OpenButton.Text = "Open"
         Me.OrderGrid.AllowUserToAddRows = False
         Me.OrderGrid.AllowUserToDeleteRows = False
-        Me.OrderGrid.Anchor = CType(15, System.Windows.Forms.AnchorStyles)
+        Me.OrderGrid.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
         Me.OrderGrid.Location = New System.Drawing.Point(12, 40)
         Me.OrderGrid.ReadOnly = True
         Me.OrderGrid.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect

@@ -16,7 +16,7 @@ Partial Class TransferInvoicesToQBNavigator
         Me.TransferButton.Text = "Transfer"
         Me.InvoiceGrid.AllowUserToAddRows = False
         Me.InvoiceGrid.AllowUserToDeleteRows = False
-        Me.InvoiceGrid.Anchor = CType(15, System.Windows.Forms.AnchorStyles)
+        Me.InvoiceGrid.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
         Me.InvoiceGrid.Location = New System.Drawing.Point(12, 40)
         Me.InvoiceGrid.ReadOnly = True
         Me.InvoiceGrid.Size = New System.Drawing.Size(616, 308)
